@@ -1,0 +1,76 @@
+Imports Ionic.Zip
+
+Public Class Form1
+
+    Private Sub btnCriarZIP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCriarZIP.Click
+
+        Try
+            Using zip As ZipFile = New ZipFile
+
+                zip.AddFile("c:\dados\Image1.jpg", "")
+                zip.AddFile("c:\dados\Videos.mdb", "TesteZip")
+                ' Nothing keeps the file's own folder path inside the archive, unlike the empty
+                ' string above, which stores the file at the archive root.
+                zip.AddFile("c:\dados\Critical.wav", Nothing)
+                zip.AddFile("c:\dados\teste.pdf")
+                zip.AddDirectory("c:\dados\SQLite", "SQLite")
+                zip.Save("c:\dados\Lanvevio_ZIP.zip")
+
+                MessageBox.Show("Arquivos zipados com sucesso")
+
+            End Using
+        Catch ex As ZipException
+            ' Only ZipException is handled here, while the extract handlers catch every Exception.
+            MessageBox.Show("Erro " + ex.Message)
+        End Try
+
+    End Sub
+    
+    Private Sub btnExtrairZIP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExtrairZIP.Click
+
+        Try
+            Using zip As ZipFile = ZipFile.Read("c:\dados\Lanvevio_ZIP.zip")
+                zip.ExtractAll("c:\dados\ZIP_Extraidos", ExtractExistingFileAction.OverwriteSilently)
+            End Using
+        Catch ex As Exception
+            MessageBox.Show("Erro " + ex.Message)
+        End Try
+
+    End Sub
+
+    Private Sub btnCriarZIPSenha_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCriarZIPSenha.Click
+
+        Try
+            Using zip As ZipFile = New ZipFile
+                ' The password is set before any file is added so that the entries added
+                ' afterwards are encrypted with it.
+                zip.Password = "numsey"
+                zip.AddFile("c:\dados\Image1.jpg", "")
+                zip.AddFile("c:\dados\Videos.mdb", "TesteZip")
+                zip.AddDirectory("c:\dados\SQLite", "SQLite")
+                zip.Save("c:\dados\Lanvevio_ZIP_SENHA.zip")
+
+                MessageBox.Show("Arquivos zipados com senha com sucesso")
+
+            End Using
+        Catch ex As ZipException
+            MessageBox.Show("Erro " + ex.Message)
+        End Try
+
+    End Sub
+
+    Private Sub btnExtrairZIPSenha_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExtrairZIPSenha.Click
+
+        Try
+            Using zip As ZipFile = ZipFile.Read("c:\dados\Lanvevio_ZIP_SENHA.zip")
+                ' The password must be set before ExtractAll so the encrypted entries can be
+                ' decrypted.
+                zip.Password = "numsey"
+                zip.ExtractAll("c:\dados\ZIP_Extraidos_SENHA", ExtractExistingFileAction.OverwriteSilently)
+            End Using
+        Catch ex As Exception
+            MessageBox.Show("Erro " + ex.Message)
+        End Try
+
+    End Sub
+End Class
