@@ -7,20 +7,19 @@ Public Class Form1
         Try
             Using zip As ZipFile = New ZipFile
 
-                zip.AddFile("c:\dados\Image1.jpg", "")
-                zip.AddFile("c:\dados\Videos.mdb", "TesteZip")
+                zip.AddFile(IO.Path.Combine(My.Settings.PastaDados, "Image1.jpg"), "")
+                zip.AddFile(IO.Path.Combine(My.Settings.PastaDados, "Videos.mdb"), "TesteZip")
                 ' Nothing keeps the file's own folder path inside the archive, unlike the empty
                 ' string above, which stores the file at the archive root.
-                zip.AddFile("c:\dados\Critical.wav", Nothing)
-                zip.AddFile("c:\dados\teste.pdf")
-                zip.AddDirectory("c:\dados\SQLite", "SQLite")
-                zip.Save("c:\dados\Lanvevio_ZIP.zip")
+                zip.AddFile(IO.Path.Combine(My.Settings.PastaDados, "Critical.wav"), Nothing)
+                zip.AddFile(IO.Path.Combine(My.Settings.PastaDados, "teste.pdf"))
+                zip.AddDirectory(IO.Path.Combine(My.Settings.PastaDados, "SQLite"), "SQLite")
+                zip.Save(IO.Path.Combine(My.Settings.PastaDados, "Lanvevio_ZIP.zip"))
 
                 MessageBox.Show("Arquivos zipados com sucesso")
 
             End Using
-        Catch ex As ZipException
-            ' Only ZipException is handled here, while the extract handlers catch every Exception.
+        Catch ex As Exception
             MessageBox.Show("Erro " + ex.Message)
         End Try
 
@@ -29,8 +28,8 @@ Public Class Form1
     Private Sub btnExtrairZIP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExtrairZIP.Click
 
         Try
-            Using zip As ZipFile = ZipFile.Read("c:\dados\Lanvevio_ZIP.zip")
-                zip.ExtractAll("c:\dados\ZIP_Extraidos", ExtractExistingFileAction.OverwriteSilently)
+            Using zip As ZipFile = ZipFile.Read(IO.Path.Combine(My.Settings.PastaDados, "Lanvevio_ZIP.zip"))
+                zip.ExtractAll(IO.Path.Combine(My.Settings.PastaDados, "ZIP_Extraidos"), ExtractExistingFileAction.OverwriteSilently)
             End Using
         Catch ex As Exception
             MessageBox.Show("Erro " + ex.Message)
@@ -45,15 +44,15 @@ Public Class Form1
                 ' The password is set before any file is added so that the entries added
                 ' afterwards are encrypted with it.
                 zip.Password = "numsey"
-                zip.AddFile("c:\dados\Image1.jpg", "")
-                zip.AddFile("c:\dados\Videos.mdb", "TesteZip")
-                zip.AddDirectory("c:\dados\SQLite", "SQLite")
-                zip.Save("c:\dados\Lanvevio_ZIP_SENHA.zip")
+                zip.AddFile(IO.Path.Combine(My.Settings.PastaDados, "Image1.jpg"), "")
+                zip.AddFile(IO.Path.Combine(My.Settings.PastaDados, "Videos.mdb"), "TesteZip")
+                zip.AddDirectory(IO.Path.Combine(My.Settings.PastaDados, "SQLite"), "SQLite")
+                zip.Save(IO.Path.Combine(My.Settings.PastaDados, "Lanvevio_ZIP_SENHA.zip"))
 
                 MessageBox.Show("Arquivos zipados com senha com sucesso")
 
             End Using
-        Catch ex As ZipException
+        Catch ex As Exception
             MessageBox.Show("Erro " + ex.Message)
         End Try
 
@@ -62,11 +61,11 @@ Public Class Form1
     Private Sub btnExtrairZIPSenha_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExtrairZIPSenha.Click
 
         Try
-            Using zip As ZipFile = ZipFile.Read("c:\dados\Lanvevio_ZIP_SENHA.zip")
+            Using zip As ZipFile = ZipFile.Read(IO.Path.Combine(My.Settings.PastaDados, "Lanvevio_ZIP_SENHA.zip"))
                 ' The password must be set before ExtractAll so the encrypted entries can be
                 ' decrypted.
                 zip.Password = "numsey"
-                zip.ExtractAll("c:\dados\ZIP_Extraidos_SENHA", ExtractExistingFileAction.OverwriteSilently)
+                zip.ExtractAll(IO.Path.Combine(My.Settings.PastaDados, "ZIP_Extraidos_SENHA"), ExtractExistingFileAction.OverwriteSilently)
             End Using
         Catch ex As Exception
             MessageBox.Show("Erro " + ex.Message)

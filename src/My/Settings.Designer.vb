@@ -43,6 +43,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("c:\dados")>  _
+        Public ReadOnly Property PastaDados() As String
+            Get
+                Return CType(Me("PastaDados"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
